@@ -248,7 +248,7 @@ Public Class Form1
                     End If
                     Sv_Koukan()
                 Else
-                    Sv_Koukan()
+                    サーブ権カウンター += 1
                 End If
             ElseIf A >= 11 And (Math.Abs(A - B)) >= 2 Then
                 If MsgBox("赤がこのゲームを取りましたか？", MsgBoxStyle.YesNo, "赤勝利？") = vbYes Then
@@ -261,7 +261,7 @@ Public Class Form1
                     End If
                     Sv_Koukan()
                 Else
-                    Sv_Koukan()
+                    サーブ権カウンター += 1
                 End If
             Else
                 サーブ権カウンター += 1
@@ -291,7 +291,7 @@ Public Class Form1
                     End If
                     Sv_Koukan()
                 Else
-                    Sv_Koukan()
+                    サーブ権カウンター += 1
                 End If
             ElseIf B >= 11 And (Math.Abs(A - B)) >= 2 Then
                 If MsgBox("青がこのゲームを取りましたか？", MsgBoxStyle.YesNo, "青勝利？") = vbYes Then
@@ -304,7 +304,7 @@ Public Class Form1
                     End If
                     Sv_Koukan()
                 Else
-                    Sv_Koukan()
+                    サーブ権カウンター += 1
                 End If
 
             Else

@@ -266,15 +266,21 @@ Public Class Form1Tests
         ClickOn("L_Label", 9)
         ClickOn("R_Label", 11)
         Assert.Equal({"青勝利？"}, Asked)
-        Assert.Equal({9L, 11, 0, 1, 2}, {F.A, F.B, F.D, F.サーブ権カウンター, F.赤先行青先行})
-        Assert.Equal("〇●", Marks())
+        Assert.Equal({9L, 11, 0, 21, 1}, {F.A, F.B, F.D, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal("●〇", Marks())
         ClickOn("NewGameButton")
         ClickOn("R_Label", 10)
         ClickOn("L_Label", 11)
         Assert.Equal({"青勝利？"}, Asked)
         ClickOn("L_Label")
         Assert.Equal({"青勝利？", "赤勝利？"}, Asked)
-        Assert.Equal({12L, 10, 0, 1}, {F.A, F.B, F.C, F.赤先行青先行})
+        Assert.Equal({12L, 10, 0, 23, 1}, {F.A, F.B, F.C, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal("〇●", Marks())
+        ClickOn("NewGameButton")
+        ClickOn("R_Label", 9)
+        ClickOn("L_Label", 11)
+        Assert.Equal({"青勝利？", "赤勝利？", "赤勝利？"}, Asked)
+        Assert.Equal({11L, 0, 21, 1}, {F.A, F.C, F.サーブ権カウンター, F.赤先行青先行})
     End Sub
 
     <Fact>
@@ -290,13 +296,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub UndoStopsAtZeroAndTheServeCounterAtOne()
+    Public Sub UndoStopsAtZeroAndStepsTheServeBackAfterNo()
         ClickOn("Button2")
         ClickOn("RED_ModosuButton")
         Assert.Equal({0L, 0, 1}, {F.A, F.C, F.サーブ権カウンター})
         ClickOn("L_Label", 11)
         ClickOn("Button2")
-        Assert.Equal({10L, 1}, {F.A, F.サーブ権カウンター})
+        Assert.Equal({10L, 11}, {F.A, F.サーブ権カウンター})
+        Assert.Equal("〇●", Marks())
     End Sub
 
     <Fact>
