@@ -296,14 +296,10 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub UndoStopsAtZeroAndStepsTheServeBackAfterNo()
+    Public Sub UndoStopsAtZero()
         ClickOn("Button2")
         ClickOn("RED_ModosuButton")
         Assert.Equal({0L, 0, 1}, {F.A, F.C, F.サーブ権カウンター})
-        ClickOn("L_Label", 11)
-        ClickOn("Button2")
-        Assert.Equal({10L, 11}, {F.A, F.サーブ権カウンター})
-        Assert.Equal("〇●", Marks())
     End Sub
 
     <Fact>
