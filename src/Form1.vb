@@ -57,16 +57,16 @@ Public Class Form1
     ''' </summary>
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        最初のフォーム_W = GetWindowRectangle(Me).Size.Width.ToString
-        最初のフォーム_H = GetWindowRectangle(Me).Size.Height.ToString
+        最初のフォーム_W = GetWindowRectangle(Me).Size.Width
+        最初のフォーム_H = GetWindowRectangle(Me).Size.Height
 
         ' The size read just above must be taken before maximizing, as the ratio below compares
         ' the designed size with the maximized one.
         WindowState = FormWindowState.Maximized
 
 
-        disp_W = GetWindowRectangle(Me).Size.Width.ToString
-        disp_H = GetWindowRectangle(Me).Size.Height.ToString
+        disp_W = GetWindowRectangle(Me).Size.Width
+        disp_H = GetWindowRectangle(Me).Size.Height
 
         画面倍率 = MagnificationCalculation(最初のフォーム_W, disp_W, 最初のフォーム_H, disp_H)
 
@@ -680,8 +680,8 @@ Public Class Form1
     ''' </summary>
     Private Sub Form1_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
         If 何もしない = 1 Then
-            disp_W = GetWindowRectangle(Me).Size.Width.ToString
-            disp_H = GetWindowRectangle(Me).Size.Height.ToString
+            disp_W = GetWindowRectangle(Me).Size.Width
+            disp_H = GetWindowRectangle(Me).Size.Height
 
             画面倍率 = MagnificationCalculation(最初のフォーム_W, disp_W, 最初のフォーム_H, disp_H)
 
