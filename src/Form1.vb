@@ -349,21 +349,11 @@ Public Class Form1
     ''' 2.0 and 2.67, and 2.0 is returned.
     ''' </summary>
     Public Function MagnificationCalculation(元_w As Integer, 先_w As Integer, 元_h As Integer, 先_h As Integer) As Double
-        Dim 元_W_X As Double
-        Dim 元_H_Y As Double
-        Dim 先_W_X As Double
-        Dim 先_H_Y As Double
         Dim 倍率 As Double
         Dim 解像度_W, 解像度_H As Double
 
-        元_W_X = 元_w
-        先_W_X = 先_w
-        元_H_Y = 元_h
-        先_H_Y = 先_h
-
-
-        解像度_W = 先_W_X / 元_W_X
-        解像度_H = 先_H_Y / 元_H_Y
+        解像度_W = 先_w / 元_w
+        解像度_H = 先_h / 元_h
 
         If 解像度_W > 解像度_H Then
             倍率 = 解像度_H
