@@ -19,14 +19,14 @@ Public Class Form1
     ''' </summary>
     Public サーブ権カウンター As Long = 1
 
-    Public A As Integer
-    Public A_string As String
-    Public B As Integer
-    Public B_string As String
-    Public C As Integer
-    Public C_string As String
-    Public D As Integer
-    Public D_string As String
+    Public 赤得点 As Integer
+    Public 赤得点_string As String
+    Public 青得点 As Integer
+    Public 青得点_string As String
+    Public 赤ゲーム数 As Integer
+    Public 赤ゲーム数_string As String
+    Public 青ゲーム数 As Integer
+    Public 青ゲーム数_string As String
 
     Public ButtonX(8) As Integer
     Public ButtonY(8) As Integer
@@ -143,8 +143,8 @@ Public Class Form1
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles NewGameButton.Click
         サーブ権カウンター = 1
-        A = 0 : L_Label.Text = A.ToString
-        B = 0 : R_Label.Text = B.ToString
+        赤得点 = 0 : L_Label.Text = 赤得点.ToString
+        青得点 = 0 : R_Label.Text = 青得点.ToString
     End Sub
 
     ''' <summary>
@@ -184,9 +184,9 @@ Public Class Form1
     ''' who served before that point. At 0 points nothing changes.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        If A >= 1 Then
-            A -= 1
-            L_Label.Text = A.ToString
+        If 赤得点 >= 1 Then
+            赤得点 -= 1
+            L_Label.Text = 赤得点.ToString
             If サーブ権カウンター > 1 Then
                 サーブ権カウンター -= 1
                 Changeofserve()
@@ -194,9 +194,9 @@ Public Class Form1
         End If
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        If B >= 1 Then
-            B -= 1
-            R_Label.Text = B.ToString
+        If 青得点 >= 1 Then
+            青得点 -= 1
+            R_Label.Text = 青得点.ToString
             If サーブ権カウンター > 1 Then
                 サーブ権カウンター -= 1
                 Changeofserve()
@@ -207,15 +207,15 @@ Public Class Form1
     ''' Undoes a red game; the count never goes below 0 here.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles RED_ModosuButton.Click
-        If C >= 1 Then
-            C -= 1
-            Gp_L_Label.Text = C.ToString
+        If 赤ゲーム数 >= 1 Then
+            赤ゲーム数 -= 1
+            Gp_L_Label.Text = 赤ゲーム数.ToString
         End If
     End Sub
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles BLUE_ModosuButton.Click
-        If D >= 1 Then
-            D -= 1
-            Gp_R_Label.Text = D.ToString
+        If 青ゲーム数 >= 1 Then
+            青ゲーム数 -= 1
+            Gp_R_Label.Text = 青ゲーム数.ToString
         End If
     End Sub
     ''' <summary>
@@ -224,20 +224,20 @@ Public Class Form1
     ''' </summary>
     Private Sub Lclick()
         If LAccCTRL = 1 Then
-            A += 1
-            L_Label.Text = A.ToString
+            赤得点 += 1
+            L_Label.Text = 赤得点.ToString
             ' A score of exactly 5 is where ends may change in the deciding game. The check fires
             ' each time red reaches 5, including again after an undo and a new point.
-            If A = 5 Then
+            If 赤得点 = 5 Then
                 EndGame_Chk()
             End If
             LAccCTRL = 0
             ' The first test covers an 11-point win without deuce, such as 11-9. The second covers
             ' deuce, where 11 or more with a lead of two is needed, such as 12-10.
-            If A >= 11 And B < 10 Then
+            If 赤得点 >= 11 And 青得点 < 10 Then
                 If MsgBox("赤がこのゲームを取りましたか？", MsgBoxStyle.YesNo, "赤勝利？") = vbYes Then
-                    C += 1
-                    Gp_L_Label.Text = C.ToString
+                    赤ゲーム数 += 1
+                    Gp_L_Label.Text = 赤ゲーム数.ToString
                     Akakati()
                     ' The order matters here. The new-game reset first sets both points and the
                     ' serve counter back, then the ends may change. Sv_Koukan finally gives first
@@ -250,10 +250,10 @@ Public Class Form1
                 Else
                     サーブ権カウンター += 1
                 End If
-            ElseIf A >= 11 And (Math.Abs(A - B)) >= 2 Then
+            ElseIf 赤得点 >= 11 And (Math.Abs(赤得点 - 青得点)) >= 2 Then
                 If MsgBox("赤がこのゲームを取りましたか？", MsgBoxStyle.YesNo, "赤勝利？") = vbYes Then
-                    C += 1
-                    Gp_L_Label.Text = C.ToString
+                    赤ゲーム数 += 1
+                    Gp_L_Label.Text = 赤ゲーム数.ToString
                     Akakati()
                     NewGameButton.PerformClick()
                     If MsgBox("チェンジエンドしますか？", MsgBoxStyle.YesNo, "チェンジエンド？") = vbYes Then
@@ -270,20 +270,20 @@ Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' Mirror of Lclick for blue, using B, D and RAccCTRL.
+    ''' Mirror of Lclick for blue, using 青得点, 青ゲーム数 and RAccCTRL.
     ''' </summary>
     Private Sub Rclick()
         If RAccCTRL = 1 Then
-            B += 1
-            R_Label.Text = B.ToString
-            If B = 5 Then
+            青得点 += 1
+            R_Label.Text = 青得点.ToString
+            If 青得点 = 5 Then
                 EndGame_Chk()
             End If
             RAccCTRL = 0
-            If B >= 11 And A < 10 Then
+            If 青得点 >= 11 And 赤得点 < 10 Then
                 If MsgBox("青がこのゲームを取りましたか？", MsgBoxStyle.YesNo, "青勝利？") = vbYes Then
-                    D += 1
-                    Gp_R_Label.Text = D.ToString
+                    青ゲーム数 += 1
+                    Gp_R_Label.Text = 青ゲーム数.ToString
                     aokati()
                     NewGameButton.PerformClick()
                     If MsgBox("チェンジエンドしますか？", MsgBoxStyle.YesNo, "チェンジエンド？") = vbYes Then
@@ -293,10 +293,10 @@ Public Class Form1
                 Else
                     サーブ権カウンター += 1
                 End If
-            ElseIf B >= 11 And (Math.Abs(A - B)) >= 2 Then
+            ElseIf 青得点 >= 11 And (Math.Abs(赤得点 - 青得点)) >= 2 Then
                 If MsgBox("青がこのゲームを取りましたか？", MsgBoxStyle.YesNo, "青勝利？") = vbYes Then
-                    D += 1
-                    Gp_R_Label.Text = D.ToString
+                    青ゲーム数 += 1
+                    Gp_R_Label.Text = 青ゲーム数.ToString
                     aokati()
                     NewGameButton.PerformClick()
                     If MsgBox("チェンジエンドしますか？", MsgBoxStyle.YesNo, "チェンジエンド？") = vbYes Then
@@ -371,17 +371,17 @@ Public Class Form1
 
         If 最大ゲーム数 = 5 Then
 
-            If C <= 2 Then
-                C += 1
-                Gp_L_Label.Text = C.ToString
+            If 赤ゲーム数 <= 2 Then
+                赤ゲーム数 += 1
+                Gp_L_Label.Text = 赤ゲーム数.ToString
             End If
 
         ElseIf 最大ゲーム数 = 7 Then
 
-            If C <= 3 Then
+            If 赤ゲーム数 <= 3 Then
 
-                C += 1
-                Gp_L_Label.Text = C.ToString
+                赤ゲーム数 += 1
+                Gp_L_Label.Text = 赤ゲーム数.ToString
             End If
 
         End If
@@ -391,16 +391,16 @@ Public Class Form1
     Private Sub Gp_R_Label_Click(sender As Object, e As EventArgs) Handles Gp_R_Label.Click
         If 最大ゲーム数 = 5 Then
 
-            If D <= 2 Then
-                D += 1
-                Gp_R_Label.Text = D.ToString
+            If 青ゲーム数 <= 2 Then
+                青ゲーム数 += 1
+                Gp_R_Label.Text = 青ゲーム数.ToString
             End If
 
         ElseIf 最大ゲーム数 = 7 Then
 
-            If D <= 3 Then
-                D += 1
-                Gp_R_Label.Text = D.ToString
+            If 青ゲーム数 <= 3 Then
+                青ゲーム数 += 1
+                Gp_R_Label.Text = 青ゲーム数.ToString
             End If
 
         End If
@@ -413,21 +413,21 @@ Public Class Form1
     Private Sub Akakati()
         If 最大ゲーム数 = 5 Then
 
-            If C = 3 Then
+            If 赤ゲーム数 = 3 Then
                 If MsgBox("赤の勝利です？", MsgBoxStyle.YesNo, "赤の勝利") = vbYes Then '3ゲーム先取時
-                    C = 0 : Gp_L_Label.Text = C.ToString
-                    D = 0 : Gp_R_Label.Text = D.ToString
+                    赤ゲーム数 = 0 : Gp_L_Label.Text = 赤ゲーム数.ToString
+                    青ゲーム数 = 0 : Gp_R_Label.Text = 青ゲーム数.ToString
                 End If
             End If
 
         ElseIf 最大ゲーム数 = 7 Then
 
-            If C = 4 Then
+            If 赤ゲーム数 = 4 Then
 
                 If MsgBox("赤の勝利です？", MsgBoxStyle.YesNo, "赤の勝利") = vbYes Then '4ゲーム先取時
 
-                    C = 0 : Gp_L_Label.Text = C.ToString
-                    D = 0 : Gp_R_Label.Text = D.ToString
+                    赤ゲーム数 = 0 : Gp_L_Label.Text = 赤ゲーム数.ToString
+                    青ゲーム数 = 0 : Gp_R_Label.Text = 青ゲーム数.ToString
                 End If
             End If
         End If
@@ -438,20 +438,20 @@ Public Class Form1
     Private Sub aokati()
         If 最大ゲーム数 = 5 Then
 
-            If D = 3 Then
+            If 青ゲーム数 = 3 Then
 
                 If MsgBox("青の勝利です？", MsgBoxStyle.YesNo, "青の勝利") = vbYes Then '3ゲーム先取時
-                    C = 0 : Gp_L_Label.Text = C.ToString
-                    D = 0 : Gp_R_Label.Text = D.ToString
+                    赤ゲーム数 = 0 : Gp_L_Label.Text = 赤ゲーム数.ToString
+                    青ゲーム数 = 0 : Gp_R_Label.Text = 青ゲーム数.ToString
                 End If
             End If
         ElseIf 最大ゲーム数 = 7 Then
 
-            If D = 4 Then
+            If 青ゲーム数 = 4 Then
 
                 If MsgBox("青の勝利です？", MsgBoxStyle.YesNo, "青の勝利") = vbYes Then '4ゲーム先取時
-                    C = 0 : Gp_L_Label.Text = C.ToString
-                    D = 0 : Gp_R_Label.Text = D.ToString
+                    赤ゲーム数 = 0 : Gp_L_Label.Text = 赤ゲーム数.ToString
+                    青ゲーム数 = 0 : Gp_R_Label.Text = 青ゲーム数.ToString
                 End If
             End If
         End If
@@ -464,11 +464,11 @@ Public Class Form1
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles FirstGameButton.Click
 
-        A = 0 : L_Label.Text = A.ToString
-        B = 0 : R_Label.Text = B.ToString
+        赤得点 = 0 : L_Label.Text = 赤得点.ToString
+        青得点 = 0 : R_Label.Text = 青得点.ToString
 
-        C = 0 : Gp_L_Label.Text = C.ToString
-        D = 0 : Gp_R_Label.Text = D.ToString
+        赤ゲーム数 = 0 : Gp_L_Label.Text = 赤ゲーム数.ToString
+        青ゲーム数 = 0 : Gp_R_Label.Text = 青ゲーム数.ToString
 
     End Sub
     ''' <summary>
@@ -635,7 +635,7 @@ Public Class Form1
     ''' </summary>
     Private Sub EndGame_Chk()
         If 最大ゲーム数 = 5 Then
-            If C = 2 And D = 2 Then
+            If 赤ゲーム数 = 2 And 青ゲーム数 = 2 Then
 
                 If MsgBox("チェンジエンドしますか？", MsgBoxStyle.YesNo, "チェンジエンド？") = vbYes Then
                     Change_end_Button.PerformClick()
@@ -645,7 +645,7 @@ Public Class Form1
 
         ElseIf 最大ゲーム数 = 7 Then
 
-            If C = 3 And D = 3 Then
+            If 赤ゲーム数 = 3 And 青ゲーム数 = 3 Then
 
                 If MsgBox("チェンジエンドしますか？", MsgBoxStyle.YesNo, "チェンジエンド？") = vbYes Then
                     Change_end_Button.PerformClick()

@@ -107,11 +107,11 @@ Public Class Form1Tests
     <Fact>
     Public Sub Job02_PointForRed()
         ClickOn("L_Label")
-        Assert.Equal({1L, 2}, {F.A, F.サーブ権カウンター})
+        Assert.Equal({1L, 2}, {F.赤得点, F.サーブ権カウンター})
         Assert.Equal("1", Shown("L_Label"))
         Assert.Equal("●〇", Marks())
         ClickOn("L_PictureBox")
-        Assert.Equal({2L, 3}, {F.A, F.サーブ権カウンター})
+        Assert.Equal({2L, 3}, {F.赤得点, F.サーブ権カウンター})
         Assert.Equal("〇●", Marks())
     End Sub
 
@@ -119,7 +119,7 @@ Public Class Form1Tests
     Public Sub Job03_PointForBlue()
         ClickOn("R_Label")
         ClickOn("R_PictureBox")
-        Assert.Equal({2L, 3}, {F.B, F.サーブ権カウンター})
+        Assert.Equal({2L, 3}, {F.青得点, F.サーブ権カウンター})
         Assert.Equal("2", Shown("R_Label"))
         Assert.Equal("〇●", Marks())
     End Sub
@@ -130,7 +130,7 @@ Public Class Form1Tests
         Dim left = Where("L_PictureBox")
         ClickOn("L_Label", 11)
         Assert.Equal({"赤勝利？", "チェンジエンド？"}, Asked)
-        Assert.Equal({0L, 1, 1, 2}, {F.A, F.C, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal({0L, 1, 1, 2}, {F.赤得点, F.赤ゲーム数, F.サーブ権カウンター, F.赤先行青先行})
         Assert.Equal("0" & "1", Shown("L_Label") & Shown("Gp_L_Label"))
         Assert.Equal("〇●", Marks())
         Assert.Equal(left, Where("L_PictureBox"))
@@ -143,7 +143,7 @@ Public Class Form1Tests
         ClickOn("Gp_R_Label")
         ClickOn("L_Label", 11)
         Assert.Equal({"赤勝利？", "赤の勝利", "チェンジエンド？"}, Asked)
-        Assert.Equal({0, 0}, {F.C, F.D})
+        Assert.Equal({0, 0}, {F.赤ゲーム数, F.青ゲーム数})
         Assert.Equal("00", Shown("Gp_L_Label") & Shown("Gp_R_Label"))
     End Sub
 
@@ -151,12 +151,12 @@ Public Class Form1Tests
     Public Sub Job06_UndoPoint()
         ClickOn("L_Label", 3)
         ClickOn("Button2")
-        Assert.Equal({2L, 3}, {F.A, F.サーブ権カウンター})
+        Assert.Equal({2L, 3}, {F.赤得点, F.サーブ権カウンター})
         Assert.Equal("2", Shown("L_Label"))
         Assert.Equal("〇●", Marks())
         ClickOn("R_Label")
         ClickOn("Button3")
-        Assert.Equal({0L, 3}, {F.B, F.サーブ権カウンター})
+        Assert.Equal({0L, 3}, {F.青得点, F.サーブ権カウンター})
         Assert.Equal("0", Shown("R_Label"))
     End Sub
 
@@ -166,7 +166,7 @@ Public Class Form1Tests
         ClickOn("Gp_R_Label")
         ClickOn("RED_ModosuButton")
         ClickOn("BLUE_ModosuButton")
-        Assert.Equal({1, 0}, {F.C, F.D})
+        Assert.Equal({1, 0}, {F.赤ゲーム数, F.青ゲーム数})
         Assert.Equal("10", Shown("Gp_L_Label") & Shown("Gp_R_Label"))
     End Sub
 
@@ -174,7 +174,7 @@ Public Class Form1Tests
     Public Sub Job08_GameByHand()
         ClickOn("Gp_L_Label", 4)
         ClickOn("Gp_R_Label")
-        Assert.Equal({3, 1}, {F.C, F.D})
+        Assert.Equal({3, 1}, {F.赤ゲーム数, F.青ゲーム数})
         Assert.Equal("31", Shown("Gp_L_Label") & Shown("Gp_R_Label"))
     End Sub
 
@@ -185,7 +185,7 @@ Public Class Form1Tests
         ClickOn("R_Label")
         ClickOn("Gp_L_Label")
         ClickOn("NewGameButton")
-        Assert.Equal({0L, 0, 1, 1, 2}, {F.A, F.B, F.サーブ権カウンター, F.C, F.赤先行青先行})
+        Assert.Equal({0L, 0, 1, 1, 2}, {F.赤得点, F.青得点, F.サーブ権カウンター, F.赤ゲーム数, F.赤先行青先行})
         Assert.Equal("00", Shown("L_Label") & Shown("R_Label"))
     End Sub
 
@@ -197,7 +197,7 @@ Public Class Form1Tests
         ClickOn("Gp_L_Label")
         ClickOn("Gp_R_Label")
         ClickOn("FirstGameButton")
-        Assert.Equal({0L, 0, 0, 0, 4, 2}, {F.A, F.B, F.C, F.D, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal({0L, 0, 0, 0, 4, 2}, {F.赤得点, F.青得点, F.赤ゲーム数, F.青ゲーム数, F.サーブ権カウンター, F.赤先行青先行})
         Assert.Equal("0000", Shown("L_Label") & Shown("R_Label") & Shown("Gp_L_Label") & Shown("Gp_R_Label"))
     End Sub
 
@@ -266,7 +266,7 @@ Public Class Form1Tests
         ClickOn("L_Label", 9)
         ClickOn("R_Label", 11)
         Assert.Equal({"青勝利？"}, Asked)
-        Assert.Equal({9L, 11, 0, 21, 1}, {F.A, F.B, F.D, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal({9L, 11, 0, 21, 1}, {F.赤得点, F.青得点, F.青ゲーム数, F.サーブ権カウンター, F.赤先行青先行})
         Assert.Equal("●〇", Marks())
         ClickOn("NewGameButton")
         ClickOn("R_Label", 10)
@@ -274,13 +274,13 @@ Public Class Form1Tests
         Assert.Equal({"青勝利？"}, Asked)
         ClickOn("L_Label")
         Assert.Equal({"青勝利？", "赤勝利？"}, Asked)
-        Assert.Equal({12L, 10, 0, 23, 1}, {F.A, F.B, F.C, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal({12L, 10, 0, 23, 1}, {F.赤得点, F.青得点, F.赤ゲーム数, F.サーブ権カウンター, F.赤先行青先行})
         Assert.Equal("〇●", Marks())
         ClickOn("NewGameButton")
         ClickOn("R_Label", 9)
         ClickOn("L_Label", 11)
         Assert.Equal({"青勝利？", "赤勝利？", "赤勝利？"}, Asked)
-        Assert.Equal({11L, 0, 21, 1}, {F.A, F.C, F.サーブ権カウンター, F.赤先行青先行})
+        Assert.Equal({11L, 0, 21, 1}, {F.赤得点, F.赤ゲーム数, F.サーブ権カウンター, F.赤先行青先行})
     End Sub
 
     <Fact>
@@ -288,18 +288,18 @@ Public Class Form1Tests
         YesTo.AddRange({"青勝利？", "青の勝利"})
         ClickOn("RadioB_Game7")
         ClickOn("Gp_R_Label", 5)
-        Assert.Equal(4, F.D)
+        Assert.Equal(4, F.青ゲーム数)
         ClickOn("BLUE_ModosuButton")
         ClickOn("R_Label", 11)
         Assert.Equal({"青勝利？", "青の勝利", "チェンジエンド？"}, Asked)
-        Assert.Equal({0, 0}, {F.C, F.D})
+        Assert.Equal({0, 0}, {F.赤ゲーム数, F.青ゲーム数})
     End Sub
 
     <Fact>
     Public Sub UndoStopsAtZero()
         ClickOn("Button2")
         ClickOn("RED_ModosuButton")
-        Assert.Equal({0L, 0, 1}, {F.A, F.C, F.サーブ権カウンター})
+        Assert.Equal({0L, 0, 1}, {F.赤得点, F.赤ゲーム数, F.サーブ権カウンター})
     End Sub
 
     <Fact>
