@@ -1,6 +1,6 @@
 Public Class Form1
 
-    Public 何もしない As Integer
+    Public ロード完了 As Integer
     Public 最初のフォーム_W As Integer
     Public 最初のフォーム_H As Integer
     Public フォント大きさ As Integer
@@ -133,7 +133,7 @@ Public Class Form1
         RadioB_Game5.Checked = True
         最大ゲーム数 = 5
 
-        何もしない = 1
+        ロード完了 = 1
 
     End Sub
 
@@ -664,12 +664,12 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Rescales only after Form1_Load has set 何もしない to 1, so the resize raised by maximizing during
+    ''' Rescales only after Form1_Load has set ロード完了 to 1, so the resize raised by maximizing during
     ''' Load is skipped until the design bounds are stored. Rescaling puts every control back at its
     ''' scaled design position, which undoes a change of ends.
     ''' </summary>
     Private Sub Form1_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
-        If 何もしない = 1 Then
+        If ロード完了 = 1 Then
             disp_W = GetWindowRectangle(Me).Size.Width
             disp_H = GetWindowRectangle(Me).Size.Height
 
