@@ -74,7 +74,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job01_OpenScoreboard()
+    Public Sub OpenScoreboard()
         F.Dispose()
         Dim failure As Exception = Nothing
         Dim waited = Diagnostics.Stopwatch.StartNew()
@@ -105,7 +105,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job02_PointForRed()
+    Public Sub PointForRed()
         ClickOn("L_Label")
         Assert.Equal({1L, 2}, {F.赤得点, F.サーブ権カウンター})
         Assert.Equal("1", Shown("L_Label"))
@@ -116,7 +116,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job03_PointForBlue()
+    Public Sub PointForBlue()
         ClickOn("R_Label")
         ClickOn("R_PictureBox")
         Assert.Equal({2L, 3}, {F.青得点, F.サーブ権カウンター})
@@ -125,7 +125,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job04_WinGame()
+    Public Sub WinGame()
         YesTo.Add("赤勝利？")
         Dim left = Where("L_PictureBox")
         ClickOn("L_Label", 11)
@@ -137,7 +137,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job05_WinMatch()
+    Public Sub WinMatch()
         YesTo.AddRange({"赤勝利？", "赤の勝利"})
         ClickOn("Gp_L_Label", 2)
         ClickOn("Gp_R_Label")
@@ -148,7 +148,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job06_UndoPoint()
+    Public Sub UndoPoint()
         ClickOn("L_Label", 3)
         ClickOn("Button2")
         Assert.Equal({2L, 3}, {F.赤得点, F.サーブ権カウンター})
@@ -161,7 +161,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_UndoGame()
+    Public Sub UndoGame()
         ClickOn("Gp_L_Label", 2)
         ClickOn("Gp_R_Label")
         ClickOn("RED_ModosuButton")
@@ -171,7 +171,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job08_GameByHand()
+    Public Sub GameByHand()
         ClickOn("Gp_L_Label", 4)
         ClickOn("Gp_R_Label")
         Assert.Equal({3, 1}, {F.赤ゲーム数, F.青ゲーム数})
@@ -179,7 +179,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job09_NewGame()
+    Public Sub NewGame()
         ClickOn("R_SV_Label")
         ClickOn("L_Label", 2)
         ClickOn("R_Label")
@@ -190,7 +190,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job10_FirstGame()
+    Public Sub FirstGame()
         ClickOn("R_SV_Label")
         ClickOn("L_Label", 2)
         ClickOn("R_Label")
@@ -202,7 +202,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job11_ChooseFirstServer()
+    Public Sub ChooseFirstServer()
         ClickOn("R_SV_Label")
         Assert.Equal(2, F.赤先行青先行)
         Assert.Equal("〇●", Marks())
@@ -212,7 +212,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job12_MatchLength()
+    Public Sub MatchLength()
         ClickOn("RadioB_Game7")
         Assert.Equal(7, F.最大ゲーム数)
         ClickOn("RadioB_Game5")
@@ -220,7 +220,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job13_ChangeEnds()
+    Public Sub ChangeEnds()
         Dim pairs = {"L_PictureBox", "R_PictureBox", "L_Label", "R_Label", "Gp_L_Label", "Gp_R_Label", "Button2", "Button3", "RED_ModosuButton", "BLUE_ModosuButton", "L_SV_Label", "R_SV_Label"}
         Dim before = pairs.Select(Function(name) Where(name)).ToArray()
         ClickOn("Change_end_Button")
@@ -232,7 +232,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job14_ChangeEndsInDecidingGame()
+    Public Sub ChangeEndsInDecidingGame()
         YesTo.Add("チェンジエンド？")
         Dim right = Where("R_PictureBox")
         ClickOn("Gp_L_Label", 2)
@@ -243,7 +243,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job15_RescaleOnResize()
+    Public Sub RescaleOnResize()
         ClickOn("Change_end_Button")
         F.Size = New Size(F.最初のフォーム_W * 1.2, F.最初のフォーム_H * 1.5)
         Assert.Equal(1.2, F.画面倍率, 6)
